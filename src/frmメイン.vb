@@ -53,15 +53,15 @@ Public Class frmメイン
         Dim dt白鍵数 As Integer = 0
         For dt鍵盤番号 As Integer = 1 To 88
             Dim dt鍵 As New Button With {.Tag = dt鍵盤番号, .FlatStyle = FlatStyle.Flat}
+            pnl鍵盤.Controls.Add(dt鍵)
+            ' (番号 + 8) Mod 12 はCからの半音数。C♯ D♯ F♯ G♯ A♯ が黒鍵
             If {1, 3, 6, 8, 10}.Contains((dt鍵盤番号 + 8) Mod 12) Then
                 dt鍵.BackColor = Color.Black
                 dt鍵.Bounds = New Rectangle(dt白鍵数 * dt横幅 - dt横幅 \ 3, 0, dt横幅 * 2 \ 3, dt高さ * 3 \ 5)
-                pnl鍵盤.Controls.Add(dt鍵)
                 dt鍵.BringToFront()
             Else
                 dt鍵.BackColor = Color.White
                 dt鍵.Bounds = New Rectangle(dt白鍵数 * dt横幅, 0, dt横幅, dt高さ)
-                pnl鍵盤.Controls.Add(dt鍵)
                 dt白鍵数 += 1
             End If
             AddHandler dt鍵.Click, AddressOf mt鍵盤クリック
