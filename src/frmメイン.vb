@@ -147,14 +147,12 @@ Public Class frmメイン
         If cmbモード.SelectedIndex = 0 Then
             dt敵 = Nothing
             dt設定 = mt選択設定()
+            lbl敵顔.Text = "" : lbl敵名.Text = "" : lbl敵LV.Text = "" : lbl敵台詞.Text = ""
         Else
             dt敵 = Activator.CreateInstance(dt敵クラス(cmbモード.SelectedIndex - 1))
             dt設定 = dt敵.Dt設定情報
-            lbl敵台詞.Text = dt敵.Dt登場台詞
+            lbl敵顔.Text = dt敵.Face : lbl敵名.Text = dt敵.Name : lbl敵LV.Text = "LV " & dt敵.LV : lbl敵台詞.Text = dt敵.Dt登場台詞
         End If
-        lbl敵顔.Text = If(dt敵 Is Nothing, "", dt敵.Face)
-        lbl敵名.Text = If(dt敵 Is Nothing, "", dt敵.Name)
-        lbl敵LV.Text = If(dt敵 Is Nothing, "", "LV " & dt敵.LV)
         mt敵HP表示()
         dt音符情報 = New Class画面表示音符情報(pic音符, dt設定, New List(Of Control) From {
             pic音符, lbl加線上1, lbl加線上2, lbl加線上3, lbl加線下1, lbl加線下2, lbl加線下3})
