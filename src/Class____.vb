@@ -154,23 +154,24 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
                 GetType(Class外部ファイル保存情報))
 
             'StreamReaderオブジェクトを作成する
-            Dim stream As New System.IO.StreamReader(dt保存ファイル名, New System.Text.UTF8Encoding(False))
+            Using stream As New System.IO.StreamReader(dt保存ファイル名, New System.Text.UTF8Encoding(False))
 
-            'DTDと外部エンティティを読まない
-            Dim settings As New System.Xml.XmlReaderSettings()
-            settings.DtdProcessing = System.Xml.DtdProcessing.Prohibit
-            settings.XmlResolver = Nothing
-            Dim reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(stream, settings)
+                'DTDと外部エンティティを読まない
+                Dim settings As New System.Xml.XmlReaderSettings()
+                settings.DtdProcessing = System.Xml.DtdProcessing.Prohibit
+                settings.XmlResolver = Nothing
+                Dim reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(stream, settings)
 
-            'XMLファイルから読み込み、逆シリアル化する
-            Dim Data As Class外部ファイル保存情報 = _
-                CType(serializer.Deserialize(reader), Class外部ファイル保存情報)
+                'XMLファイルから読み込み、逆シリアル化する
+                Dim Data As Class外部ファイル保存情報 = _
+                    CType(serializer.Deserialize(reader), Class外部ファイル保存情報)
 
-            '閉じる
-            stream.Close()
+                '閉じる
+                stream.Close()
 
-            dt読み込みデータ = Data
-            Return True
+                dt読み込みデータ = Data
+                Return True
+            End Using
         Catch ex As Exception
             Dim dt例外 As Exception = ex
             Return False

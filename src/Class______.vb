@@ -12,17 +12,18 @@ Public Class Class音符情報処理
         Public B As Integer
     End Class
     ''' <summary>
-    ''' One set of offsets is kept per instance and shared by every conversion it makes.
+    ''' One set of offsets is kept per instance and set again by every conversion it makes.
     ''' </summary>
     Private dtシャープフラット As New Classシャープフラット情報
 
     ''' <summary>
     ''' Applies the key signature for counts 1..7. Sharps are added in the order F C G D A E B,
     ''' and flats in the order B E A D G C F. Sharps take priority when both are set, and any
-    ''' other count adds nothing. Offsets are only ever set, never reset to 0, so a signature
-    ''' applied earlier on this instance stays in effect.
+    ''' other count adds nothing. Offsets from a signature applied earlier on this instance are
+    ''' cleared first.
     ''' </summary>
     Private Sub mt臨時記号セット(ByVal dt選択音設定 As Class設定)
+        dtシャープフラット = New Classシャープフラット情報
         If dt選択音設定.Dtシャープ <> -1 Then
             Select Case dt選択音設定.Dtシャープ
                 Case 1

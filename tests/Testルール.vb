@@ -9,6 +9,9 @@ Public Class Testルール
         Assert.Equal(45, New Class音符情報処理().mt音符番号から鍵盤番号変換(7, Mt設定(Class設定.Enum音部記号.ト音記号, dtシャープ:=6)))
         Assert.Equal(11, New Class音符情報処理().mt音符番号から鍵盤番号変換(0, Mt設定(Class設定.Enum音部記号.ヘ音記号)))
         Assert.Equal(17, New Class音符情報処理().mt音符番号から鍵盤番号変換(4, Mt設定(Class設定.Enum音部記号.ヘ音記号, dtフラット:=4)))
+        Dim dt情報処理 As New Class音符情報処理
+        dt情報処理.mt音符番号から鍵盤番号変換(0, Mt設定(Class設定.Enum音部記号.ト音記号, dtシャープ:=2))
+        Assert.Equal(40, dt情報処理.mt音符番号から鍵盤番号変換(5, Mt設定(Class設定.Enum音部記号.ト音記号, dtフラット:=1)))
     End Sub
 
     <Fact>
@@ -41,11 +44,11 @@ Public Class Testルール
     <Fact>
     Sub ダメージでHPが0以下になると倒れそれ以上減らない()
         Dim dt敵 As New Class敵情報.Class敵_モル作
-        dt敵.mtダメージヒット(700)
+        Assert.True(dt敵.mtダメージヒット(700))
         Assert.True(dt敵.dt生死)
-        dt敵.mtダメージヒット(100)
+        Assert.False(dt敵.mtダメージヒット(100))
         Assert.False(dt敵.dt生死)
-        dt敵.mtダメージヒット(100)
+        Assert.False(dt敵.mtダメージヒット(100))
         Assert.Equal(-30, dt敵.HP)
     End Sub
 

@@ -43,14 +43,15 @@ Public MustInherit Class ClassBase敵情報
         End With
     End Sub
     Function mtダメージヒット(ByVal dtダメージ) As Boolean
-        ' Damage is ignored once dead. HP may end below zero and is not clamped.
+        ' Damage is ignored once dead. HP may end below zero and is not clamped. Returns whether the
+        ' opponent is still alive.
         If Me.dt生死 Then
             Me.HP -= dtダメージ
             If Me.HP <= 0 Then
                 Me.dt生死 = False
             End If
         End If
-        Return Me.HP
+        Return Me.dt生死
     End Function
     Function mt攻撃() As String
         ' A new generator is made on every call, seeded from the tick count, so calls within the
