@@ -94,16 +94,16 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
     ''' Keeps the list free of duplicate names.
     ''' </summary>
     Public Sub Mt倒した敵名保存(ByVal dt敵名 As String)
-        For Each koushin As String In Me.dt倒した敵
-            If koushin = dt敵名 Then Exit Sub
+        For Each dt登録済み敵名 As String In Me.dt倒した敵
+            If dt登録済み敵名 = dt敵名 Then Exit Sub
         Next
         Me.dt倒した敵.Add(dt敵名)
 
     End Sub
 
     Public Function Mt倒した敵か照会(ByVal dt敵名 As String) As Boolean
-        For Each koushin As String In Me.dt倒した敵
-            If koushin = dt敵名 Then Return True
+        For Each dt登録済み敵名 As String In Me.dt倒した敵
+            If dt登録済み敵名 = dt敵名 Then Return True
         Next
         Return False
     End Function
@@ -113,7 +113,7 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
         ' caller is not told the file was not written. The file is overwritten as UTF-8 without a
         ' byte order mark.
         Try
-            Dim dt保存ファイル名 As String = Me.dtシステムパス & Class外部ファイル保存情報.dt保存ファイル名
+            Dim dt保存ファイルパス As String = Me.dtシステムパス & Class外部ファイル保存情報.dt保存ファイル名
 
 
             '保存先のフォルダーが存在しない場合、フォルダーを作成する
@@ -128,7 +128,7 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(Class外部ファイル保存情報))
 
             'ファイルを開く
-            Dim stream As New System.IO.StreamWriter(dt保存ファイル名, False, New System.Text.UTF8Encoding(False))
+            Dim stream As New System.IO.StreamWriter(dt保存ファイルパス, False, New System.Text.UTF8Encoding(False))
 
             'シリアル化し、XMLファイルに保存する
             serializer.Serialize(stream, Me)
@@ -146,7 +146,7 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
     ''' </summary>
     Function 設定読み込み(ByRef dt読み込みデータ As Class外部ファイル保存情報) As Boolean
         Try
-            Dim dt保存ファイル名 As String = Me.dtシステムパス & Class外部ファイル保存情報.dt保存ファイル名
+            Dim dt保存ファイルパス As String = Me.dtシステムパス & Class外部ファイル保存情報.dt保存ファイル名
 
             'XmlSerializerオブジェクトを作成
             'オブジェクトの型を指定する
@@ -154,7 +154,7 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
                 GetType(Class外部ファイル保存情報))
 
             'StreamReaderオブジェクトを作成する
-            Using stream As New System.IO.StreamReader(dt保存ファイル名, New System.Text.UTF8Encoding(False))
+            Using stream As New System.IO.StreamReader(dt保存ファイルパス, New System.Text.UTF8Encoding(False))
 
                 'DTDと外部エンティティを読まない
                 Dim settings As New System.Xml.XmlReaderSettings()

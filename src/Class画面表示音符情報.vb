@@ -15,8 +15,8 @@ Public Class Class画面表示音符情報
     End Property
     Public Pic音符 As PictureBox
     Dim dt音設定 As Class設定
-    Public Sub New(ByRef dtpic1 As PictureBox, ByVal dt音記号情報 As Class設定, ByRef dtコントロールリスト情報 As List(Of Control))
-        Pic音符 = dtpic1
+    Public Sub New(ByRef dtpic音符 As PictureBox, ByVal dt音記号情報 As Class設定, ByRef dtコントロールリスト情報 As List(Of Control))
+        Pic音符 = dtpic音符
         dt音設定 = dt音記号情報
         dtコントロールリスト = dtコントロールリスト情報
         Pic音符.Visible = True

@@ -56,10 +56,10 @@ Public MustInherit Class ClassBase敵情報
     Function mt攻撃() As String
         ' A new generator is made on every call, seeded from the tick count, so calls within the
         ' same tick pick the same line.
-        Dim num = New System.Random(1432 + System.Environment.TickCount)
+        Dim dt乱数 = New System.Random(1432 + System.Environment.TickCount)
         ' The upper bound of Next is exclusive, so every index it returns is valid. With an empty
         ' list it returns 0 and the lookup throws.
-        Dim rndInt = num.Next(0, _dt攻撃台詞.Count)
+        Dim rndInt = dt乱数.Next(0, _dt攻撃台詞.Count)
         Return _dt攻撃台詞(rndInt)
     End Function
 
