@@ -136,7 +136,6 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
             'ファイルを閉じる
             stream.Close()
         Catch ex As Exception
-            Dim dt例外 As Exception = ex
         End Try
     End Sub
     ''' <summary>
@@ -163,17 +162,15 @@ Public Class Class外部ファイル保存情報  'XMLシリアライズ用
                 Dim reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(stream, settings)
 
                 'XMLファイルから読み込み、逆シリアル化する
-                Dim Data As Class外部ファイル保存情報 = _
+                dt読み込みデータ = _
                     CType(serializer.Deserialize(reader), Class外部ファイル保存情報)
 
                 '閉じる
                 stream.Close()
 
-                dt読み込みデータ = Data
                 Return True
             End Using
         Catch ex As Exception
-            Dim dt例外 As Exception = ex
             Return False
         End Try
     End Function

@@ -39,8 +39,7 @@ Public Class Class画面表示音符情報
     End Sub
     Private Function mt音程から高さ算出(ByVal dt音程) As Integer
         ' Higher pitch gives a smaller Y, so the note sits higher; pitch 5 gives 310 - 70 = 240.
-        Dim 高さ As Integer = 310 - 14 * dt音程
-        Return 高さ
+        Return 310 - 14 * dt音程
     End Function
     Public Function mt正否チェック(ByVal dt入力鍵盤番号) As Boolean
         If 表示音鍵盤番号 = dt入力鍵盤番号 Then

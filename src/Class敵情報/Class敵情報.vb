@@ -29,15 +29,13 @@ Public MustInherit Class ClassBase敵情報
             'HP
             '難易度速度関係
             Dim dt1分あたりの問題数 As Integer = 110 * (.Dt設定情報.dt速度インターバル + 6)
-            ' The local hides the field of the same name, so Me. is needed below to store it. "/"
-            ' gives a Double, which is rounded when stored. For example, interval 4 and move
+            ' "/" gives a Double, which is rounded when stored. For example, interval 4 and move
             ' amount 2 give 110 × 10 = 1100 per minute, then 60000 / 1100 × 2 − 1 ≈ 108.09, stored
             ' as 108.
-            Dim dtデバッグ問題数 As Integer = ((60000 / dt1分あたりの問題数) * .Dt設定情報.dt速度移動量) - 1
+            .dtデバッグ問題数 = ((60000 / dt1分あたりの問題数) * .Dt設定情報.dt速度移動量) - 1
             ' The difficulty counts as its enum's underlying value. With value 1 this is 108 × 1 ×
             ' 100 = 10800, and HP below becomes 10800 × 0.7 = 7560.
-            Dim dt体力 As Integer = dtデバッグ問題数 * .Dt設定情報.Dt難易度 * 100
-            Me.dtデバッグ問題数 = dtデバッグ問題数
+            Dim dt体力 As Integer = .dtデバッグ問題数 * .Dt設定情報.Dt難易度 * 100
             .HP = dt体力 * .HP割合
 
         End With

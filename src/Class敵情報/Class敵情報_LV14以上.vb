@@ -118,7 +118,6 @@ Namespace Class敵情報
         Inherits ClassBase敵情報
 
         Public Sub New()
-            MyBase.New()
             Me.Mt初期化()
         End Sub
         Public Sub Mt初期化()
