@@ -80,8 +80,8 @@ Public Class Class設定
                 Dt最低音 = 3
                 Dt最高音 = 19
             Case Enum難易度.むずかしい
-                Dt最低音 = 0
-                Dt最高音 = 22
+                Dt最低音 = Class共通定数.dt楽譜最低音程
+                Dt最高音 = Class共通定数.dt楽譜最高音程
         End Select
     End Sub
 

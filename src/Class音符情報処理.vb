@@ -118,7 +118,7 @@ Public Class Class音符情報処理
         If dt選択音設定.Dt選択音部記号 = Class設定.Enum音部記号.ト音記号 Then
             ' With accidentals applied, treble keys run from 31 (note 0 as E flat) to 70 (note
             ' 22 as F sharp).
-            dt鍵盤番号 += 32
+            dt鍵盤番号 += Class共通定数.dt鍵盤ト音記号最低音程
             ' Offsets climb by 2 per whole step and by 1 for E–F and B–C, repeating +12 every
             ' seven notes. For example, note 7 is E an octave up: 32 + 12 = 44, or 45 with six
             ' sharps.
@@ -197,7 +197,7 @@ Public Class Class音符情報処理
         ElseIf dt選択音設定.Dt選択音部記号 = Class設定.Enum音部記号.ヘ音記号 Then
             ' With accidentals applied, bass keys run from 10 (note 0 as G flat) to 50 (note
             ' 22 as A sharp).
-            dt鍵盤番号 += 11
+            dt鍵盤番号 += Class共通定数.dt鍵盤ヘ音記号最低音程
             ' Bass offsets follow the same step pattern starting from G. For example, note 4
             ' is D: 11 + 7 = 18, or 17 with four flats.
             Select Case dt音符番号
